@@ -7,8 +7,7 @@ Public Class NWContexto
     Public Function GetProdutoPorID(productID As Integer) As Product
         Dim meuDC As New NorthwindDataContext
         ' Nothing when no product has this number.
-        Dim produtoProcurado = meuDC.Products.Where(Function(prod) prod.ProductID = productID).Select(Function(prod) prod).FirstOrDefault
-        Return produtoProcurado
+        Return meuDC.Products.Where(Function(prod) prod.ProductID = productID).FirstOrDefault
     End Function
 
     Public Function GetFuncionarios() As List(Of Employee)
